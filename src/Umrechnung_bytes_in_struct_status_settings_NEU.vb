@@ -614,6 +614,192 @@ Partial Module Umrechnung_bytes_in_struct_status_settings_NEU
 
     End Function
 
+    ''' <summary>
+    ''' Inverse of structure_values_in_status_mcu_only_for_create_system: walks the status block read
+    ''' with command 07 in the same family order and strides (MPPT 35, load 33, charger 39, MCS 34
+    ''' bytes per present slot, after a header of 68 bytes, 72 from firmware 224 on) and decodes the
+    ''' configuration bits that the builder writes. A slot is present when its address is not 999.
+    ''' No measured value is assigned, as their positions are not known here. Below firmware 109 it
+    ''' returns False and changes nothing; it also returns False when a present block lies past the
+    ''' end of data_bytes (that block and the later ones are not decoded).
+    ''' </summary>
+    Public Function status_mcu_values_in_structure(ByVal data_bytes() As Byte,
+                                                  ByVal adresses As Variablen_Strukturen.DEVICE_ADRESSES,
+                                                  ByRef mcu As Variablen_Strukturen.STATUS_VALUES_MCU,
+                                                  ByRef charger_00 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_01 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_02 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_03 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_04 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_05 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_06 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_07 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_08 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_09 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_10 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_11 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_12 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_13 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_14 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef charger_15 As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER,
+                                                  ByRef load_00 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_01 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_02 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_03 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_04 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_05 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_06 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_07 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_08 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_09 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_10 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_11 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_12 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_13 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_14 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef load_15 As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD,
+                                                  ByRef mppt_00 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_01 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_02 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_03 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_04 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_05 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_06 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_07 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_08 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_09 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_10 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_11 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_12 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_13 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_14 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mppt_15 As Variablen_Strukturen.STATUS_VALUES_MPPT,
+                                                  ByRef mcs_00 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_01 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_02 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_03 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_04 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_05 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_06 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_07 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_08 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_09 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_10 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_11 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_12 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_13 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_14 As Variablen_Strukturen.STATUS_VALUES_MCS,
+                                                  ByRef mcs_15 As Variablen_Strukturen.STATUS_VALUES_MCS) As Boolean
+
+        If MCU_Serialnumber < 109 Then Return False
+        Dim walk_ok As Boolean = True
+        Dim p As Integer = 68
+        If MCU_Serialnumber >= 224 Then p = 72
+
+        block_start(adresses.adress_mppt_00, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_01, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_02, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_03, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_04, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_05, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_06, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_07, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_08, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_09, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_10, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_11, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_12, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_13, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_14, 35, data_bytes, p, walk_ok)
+        block_start(adresses.adress_mppt_15, 35, data_bytes, p, walk_ok)
+
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_00, 33, data_bytes, p, walk_ok), load_00)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_01, 33, data_bytes, p, walk_ok), load_01)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_02, 33, data_bytes, p, walk_ok), load_02)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_03, 33, data_bytes, p, walk_ok), load_03)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_04, 33, data_bytes, p, walk_ok), load_04)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_05, 33, data_bytes, p, walk_ok), load_05)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_06, 33, data_bytes, p, walk_ok), load_06)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_07, 33, data_bytes, p, walk_ok), load_07)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_08, 33, data_bytes, p, walk_ok), load_08)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_09, 33, data_bytes, p, walk_ok), load_09)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_10, 33, data_bytes, p, walk_ok), load_10)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_11, 33, data_bytes, p, walk_ok), load_11)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_12, 33, data_bytes, p, walk_ok), load_12)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_13, 33, data_bytes, p, walk_ok), load_13)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_14, 33, data_bytes, p, walk_ok), load_14)
+        decode_load_status(data_bytes, block_start(adresses.adress_mps_load_15, 33, data_bytes, p, walk_ok), load_15)
+
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_00, 39, data_bytes, p, walk_ok), charger_00)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_01, 39, data_bytes, p, walk_ok), charger_01)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_02, 39, data_bytes, p, walk_ok), charger_02)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_03, 39, data_bytes, p, walk_ok), charger_03)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_04, 39, data_bytes, p, walk_ok), charger_04)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_05, 39, data_bytes, p, walk_ok), charger_05)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_06, 39, data_bytes, p, walk_ok), charger_06)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_07, 39, data_bytes, p, walk_ok), charger_07)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_08, 39, data_bytes, p, walk_ok), charger_08)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_09, 39, data_bytes, p, walk_ok), charger_09)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_10, 39, data_bytes, p, walk_ok), charger_10)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_11, 39, data_bytes, p, walk_ok), charger_11)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_12, 39, data_bytes, p, walk_ok), charger_12)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_13, 39, data_bytes, p, walk_ok), charger_13)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_14, 39, data_bytes, p, walk_ok), charger_14)
+        decode_charger_status(data_bytes, block_start(adresses.adress_mps_charger_15, 39, data_bytes, p, walk_ok), charger_15)
+
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_00, 34, data_bytes, p, walk_ok), mcs_00)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_01, 34, data_bytes, p, walk_ok), mcs_01)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_02, 34, data_bytes, p, walk_ok), mcs_02)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_03, 34, data_bytes, p, walk_ok), mcs_03)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_04, 34, data_bytes, p, walk_ok), mcs_04)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_05, 34, data_bytes, p, walk_ok), mcs_05)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_06, 34, data_bytes, p, walk_ok), mcs_06)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_07, 34, data_bytes, p, walk_ok), mcs_07)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_08, 34, data_bytes, p, walk_ok), mcs_08)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_09, 34, data_bytes, p, walk_ok), mcs_09)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_10, 34, data_bytes, p, walk_ok), mcs_10)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_11, 34, data_bytes, p, walk_ok), mcs_11)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_12, 34, data_bytes, p, walk_ok), mcs_12)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_13, 34, data_bytes, p, walk_ok), mcs_13)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_14, 34, data_bytes, p, walk_ok), mcs_14)
+        decode_mcs_status(data_bytes, block_start(adresses.adress_mcs_15, 34, data_bytes, p, walk_ok), mcs_15)
+
+        Return walk_ok
+    End Function
+
+    ''' <summary>
+    ''' Start of the block of one slot, and p moved past it; -1 when the slot is absent or its block
+    ''' does not fit into data_bytes (walk_ok then turns False).
+    ''' </summary>
+    Private Function block_start(ByVal adress As Integer, ByVal stride As Integer, ByVal data_bytes() As Byte, ByRef p As Integer, ByRef walk_ok As Boolean) As Integer
+        If adress = 999 Then Return -1
+        If p + stride > data_bytes.Length Then
+            walk_ok = False
+            Return -1
+        End If
+        p = p + stride
+        Return p - stride
+    End Function
+
+    Private Sub decode_load_status(ByVal data_bytes() As Byte, ByVal q As Integer, ByRef load As Variablen_Strukturen.STATUS_VALUES_MPS_LOAD)
+        If q < 0 Then Exit Sub
+        load.grounding = return_grounding(3, data_bytes(q + 22))
+    End Sub
+
+    Private Sub decode_charger_status(ByVal data_bytes() As Byte, ByVal q As Integer, ByRef charger As Variablen_Strukturen.STATUS_VALUES_MPS_CHARGER)
+        If q < 0 Then Exit Sub
+        charger.Dump_or_Direct = return_DUMP_or_Direct(0, data_bytes(q + 27))
+        charger.bank_or_pwm = return_Bank_or_Pwm(1, data_bytes(q + 27))
+        charger.grounding = return_grounding(2, data_bytes(q + 27))
+    End Sub
+
+    Private Sub decode_mcs_status(ByVal data_bytes() As Byte, ByVal q As Integer, ByRef mcs As Variablen_Strukturen.STATUS_VALUES_MCS)
+        If q < 0 Then Exit Sub
+        mcs.resolution = return_resolution(0, data_bytes(q + 18))
+        mcs.grounding = return_grounding(1, data_bytes(q + 18))
+        mcs.current_range = Current_range_calculation_MCS(data_bytes(q + 19))
+    End Sub
+
 #End Region
 
 End Module

@@ -74,6 +74,12 @@ Module Variablen_Strukturen_sonstige
     Public modem_connected As Boolean = False
     Public interface_port As String = ""
     ''' <summary>
+    ''' Result of the interface reads: 0 = the read went through.
+    ''' </summary>
+    Public Enum linkerror
+        No_Error = 0
+    End Enum
+    ''' <summary>
     ''' Assigning this Structure copies it by value, but its Byte() fields are references, so a copy
     ''' shares the same command arrays. Every field is Nothing until assigned.
     ''' </summary>
