@@ -15,7 +15,7 @@ Module Interface_maincalls
         Dim number_of_bytes_to_send As Integer
         Dim send_bytes(2) As Byte
         Dim answer_byte(2) As Byte
-        Dim bytes_received(0) As Byte
+        Dim bytes_received(41664) As Byte
         Dim number_of_bytes_to_receiv As Integer
         Dim Count As Integer
 
@@ -2270,7 +2270,7 @@ ende_:
         Else
 
         End If
-        Modem_antwort_auf_ATH0_Befehl += dec_ascii_wandler(answer_(0))
+        Modem_antwort_auf_ATH0_Befehl += dec_ascii_wandler(answer(0))
 
         send(0) = 84
         If Message_function(interface_communication_mcu_comport(send, 1, answer, True, answer_, 0, False), number) = 0 Then
@@ -2279,7 +2279,7 @@ ende_:
         Else
 
         End If
-        Modem_antwort_auf_ATH0_Befehl += dec_ascii_wandler(answer_(0))
+        Modem_antwort_auf_ATH0_Befehl += dec_ascii_wandler(answer(0))
 
         send(0) = 72
         If Message_function(interface_communication_mcu_comport(send, 1, answer, True, answer_, 0, False), number) = 0 Then
@@ -2288,7 +2288,7 @@ ende_:
         Else
 
         End If
-        Modem_antwort_auf_ATH0_Befehl += dec_ascii_wandler(answer_(0))
+        Modem_antwort_auf_ATH0_Befehl += dec_ascii_wandler(answer(0))
 
         send(0) = 48
         If Message_function(interface_communication_mcu_comport(send, 1, answer, True, answer_, 0, False), number) = 0 Then
@@ -2297,7 +2297,7 @@ ende_:
         Else
 
         End If
-        Modem_antwort_auf_ATH0_Befehl += dec_ascii_wandler(answer_(0))
+        Modem_antwort_auf_ATH0_Befehl += dec_ascii_wandler(answer(0))
 
         send(0) = 13
         If Message_function(interface_communication_mcu_comport(send, 1, answer, True, answer_, 0, False), number) = 0 Then

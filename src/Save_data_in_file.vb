@@ -83,9 +83,6 @@ Module Save_data_in_file
                                         & ChrW(9) & "failure2" _
                                         & ChrW(9) & "overvoltage" _
                                         & ChrW(9) & "power_up" _
-                                        & ChrW(9) & "serialnumber_part1" _
-                                        & ChrW(9) & "serialnumber_part2" _
-                                        & ChrW(9) & "serialnumber_part3" _
                                         & ChrW(9) & "typ" _
                                         & ChrW(9) & "versionnumber" _
                                         & ChrW(9) & " " _
@@ -184,41 +181,21 @@ Module Save_data_in_file
                                        & ChrW(9) & "mps_load_00 Ah" _
                                        & ChrW(9) & "mps_load_00 current" _
                                        & ChrW(9) & "mps_load_00 grounding" _
-                                       & ChrW(9) & "mps_load_00 load_off_because_of_high_temperature" _
-                                       & ChrW(9) & "mps_load_00 load_off_because_of_low_soc" _
-                                       & ChrW(9) & "mps_load_00 load_off_because_of_over_current" _
-                                       & ChrW(9) & "mps_load_00 load_off_because_of_time_setting" _
-                                       & ChrW(9) & "mps_load_00 load_on_off" _
                                       & ChrW(9) & "mps_load_00 max_current_today_in_percent" _
                                         & ChrW(9) & " " _
                                        & ChrW(9) & "mps_load_01 Ah" _
                                        & ChrW(9) & "mps_load_01 current" _
                                        & ChrW(9) & "mps_load_01 grounding" _
-                                       & ChrW(9) & "mps_load_01 load_off_because_of_high_temperature" _
-                                       & ChrW(9) & "mps_load_01 load_off_because_of_low_soc" _
-                                       & ChrW(9) & "mps_load_01 load_off_because_of_over_current" _
-                                       & ChrW(9) & "mps_load_01 load_off_because_of_time_setting" _
-                                       & ChrW(9) & "mps_load_01 load_on_off" _
                                       & ChrW(9) & "mps_load_01 max_current_today_in_percent" _
                                         & ChrW(9) & " " _
                                        & ChrW(9) & "mps_load_02 Ah" _
                                        & ChrW(9) & "mps_load_02 current" _
                                        & ChrW(9) & "mps_load_02 grounding" _
-                                       & ChrW(9) & "mps_load_02 load_off_because_of_high_temperature" _
-                                       & ChrW(9) & "mps_load_02 load_off_because_of_low_soc" _
-                                       & ChrW(9) & "mps_load_02 load_off_because_of_over_current" _
-                                       & ChrW(9) & "mps_load_02 load_off_because_of_time_setting" _
-                                       & ChrW(9) & "mps_load_02 load_on_off" _
                                       & ChrW(9) & "mps_load_02 max_current_today_in_percent" _
                                         & ChrW(9) & " " _
                                        & ChrW(9) & "mps_load_03 Ah" _
                                        & ChrW(9) & "mps_load_03 current" _
                                        & ChrW(9) & "mps_load_03 grounding" _
-                                       & ChrW(9) & "mps_load_03 load_off_because_of_high_temperature" _
-                                       & ChrW(9) & "mps_load_03 load_off_because_of_low_soc" _
-                                       & ChrW(9) & "mps_load_03 load_off_because_of_over_current" _
-                                       & ChrW(9) & "mps_load_03 load_off_because_of_time_setting" _
-                                       & ChrW(9) & "mps_load_03 load_on_off" _
                                       & ChrW(9) & "mps_load_03 max_current_today_in_percent")
         ' Closing flushes the header to disk, so the counting pass below reads it as the first
         ' line.

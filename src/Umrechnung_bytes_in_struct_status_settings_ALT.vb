@@ -366,6 +366,7 @@ Partial Module Umrechnung_bytes_in_struct_status_settings_ALT
             .off_Battery_voltage = voltage_calculation_settings(bytes_sending_settings(i + 12), bytes_sending_settings(i + 11))
 
             .on_SOC = (bytes_sending_settings(i + 13))
+            .off_SOC = (bytes_sending_settings(i + 14))
 
         End With
 

@@ -459,7 +459,7 @@ Partial Module Umrechnung_bytes_in_struct_status_settings_NEU
         If array_voltage(0) = 1 Then return_system_voltage = "12V"
         If array_voltage(1) = 1 Then return_system_voltage = "24V"
         If array_voltage(2) = 1 Then return_system_voltage = "48V"
-        If array_voltage(0) = 0 & array_voltage(1) = 0 & array_voltage(2) = 0 Then return_system_voltage = "INDIVIDUAL"
+        If array_voltage(0) = 0 And array_voltage(1) = 0 And array_voltage(2) = 0 Then return_system_voltage = "INDIVIDUAL"
     End Function
     Public Function return_battery_type(ByVal battery_type As Byte) As String
         Dim array_batterytype(20) As Integer

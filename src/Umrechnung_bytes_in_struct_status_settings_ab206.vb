@@ -611,13 +611,13 @@ Module Umrechnung_bytes_in_struct_status_settings_ab206
         settings_relay_of_the_mcu.relaise_2_battery_SOC_event_controller = bytes_sending_settings(startet + 17)
         settings_relay_of_the_mcu.relaise_2_battery_temperature_event_controller = bytes_sending_settings(startet + 18)
 
-        settings_relay_of_the_mcu.relaise_2_Reset_only_after_Resetcommand = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 19))
-        settings_relay_of_the_mcu.relaise_2_Relay_normally_active = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 19))
+        settings_relay_of_the_mcu.relaise_2_Reset_only_after_Resetcommand = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(6, bytes_sending_settings(startet + 19))
+        settings_relay_of_the_mcu.relaise_2_Relay_normally_active = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(7, bytes_sending_settings(startet + 19))
 
-        settings_relay_of_the_mcu.relaise_2_event_MCU_devices_lost = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(2, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_2_event_MCU_power_up = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(3, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_2_event_MCU_bus_problem = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(4, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_2_event_MCU_battery_overvoltage = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(5, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_2_event_MCU_devices_lost = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_2_event_MCU_power_up = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_2_event_MCU_bus_problem = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(2, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_2_event_MCU_battery_overvoltage = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(3, bytes_sending_settings(startet + 20))
 
         settings_relay_of_the_mcu.relaise_2_event_MCU_intern_Temp_lower_Temp_event_value = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 21))
         settings_relay_of_the_mcu.relaise_2_event_MCU_intern_Temp_higher_Temp_event_value = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 21))
@@ -685,13 +685,13 @@ Module Umrechnung_bytes_in_struct_status_settings_ab206
         settings_relay_of_the_mcu.relaise_3_battery_SOC_event_controller = bytes_sending_settings(startet + 17)
         settings_relay_of_the_mcu.relaise_3_battery_temperature_event_controller = bytes_sending_settings(startet + 18)
 
-        settings_relay_of_the_mcu.relaise_3_Reset_only_after_Resetcommand = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 19))
-        settings_relay_of_the_mcu.relaise_3_Relay_normally_active = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 19))
+        settings_relay_of_the_mcu.relaise_3_Reset_only_after_Resetcommand = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(6, bytes_sending_settings(startet + 19))
+        settings_relay_of_the_mcu.relaise_3_Relay_normally_active = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(7, bytes_sending_settings(startet + 19))
 
-        settings_relay_of_the_mcu.relaise_3_event_MCU_devices_lost = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(2, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_3_event_MCU_power_up = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(3, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_3_event_MCU_bus_problem = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(4, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_3_event_MCU_battery_overvoltage = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(5, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_3_event_MCU_devices_lost = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_3_event_MCU_power_up = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_3_event_MCU_bus_problem = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(2, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_3_event_MCU_battery_overvoltage = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(3, bytes_sending_settings(startet + 20))
 
         settings_relay_of_the_mcu.relaise_3_event_MCU_intern_Temp_lower_Temp_event_value = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 21))
         settings_relay_of_the_mcu.relaise_3_event_MCU_intern_Temp_higher_Temp_event_value = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 21))
@@ -758,13 +758,13 @@ Module Umrechnung_bytes_in_struct_status_settings_ab206
         settings_relay_of_the_mcu.relaise_4_battery_SOC_event_controller = bytes_sending_settings(startet + 17)
         settings_relay_of_the_mcu.relaise_4_battery_temperature_event_controller = bytes_sending_settings(startet + 18)
 
-        settings_relay_of_the_mcu.relaise_4_Reset_only_after_Resetcommand = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 19))
-        settings_relay_of_the_mcu.relaise_4_Relay_normally_active = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 19))
+        settings_relay_of_the_mcu.relaise_4_Reset_only_after_Resetcommand = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(6, bytes_sending_settings(startet + 19))
+        settings_relay_of_the_mcu.relaise_4_Relay_normally_active = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(7, bytes_sending_settings(startet + 19))
 
-        settings_relay_of_the_mcu.relaise_4_event_MCU_devices_lost = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(2, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_4_event_MCU_power_up = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(3, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_4_event_MCU_bus_problem = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(4, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_4_event_MCU_battery_overvoltage = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(5, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_4_event_MCU_devices_lost = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_4_event_MCU_power_up = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_4_event_MCU_bus_problem = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(2, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_4_event_MCU_battery_overvoltage = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(3, bytes_sending_settings(startet + 20))
 
         settings_relay_of_the_mcu.relaise_4_event_MCU_intern_Temp_lower_Temp_event_value = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 21))
         settings_relay_of_the_mcu.relaise_4_event_MCU_intern_Temp_higher_Temp_event_value = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 21))
@@ -836,13 +836,13 @@ Module Umrechnung_bytes_in_struct_status_settings_ab206
         settings_relay_of_the_mcu.relaise_5_battery_SOC_event_controller = bytes_sending_settings(startet + 17)
         settings_relay_of_the_mcu.relaise_5_battery_temperature_event_controller = bytes_sending_settings(startet + 18)
 
-        settings_relay_of_the_mcu.relaise_5_Reset_only_after_Resetcommand = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 19))
-        settings_relay_of_the_mcu.relaise_5_Relay_normally_active = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 19))
+        settings_relay_of_the_mcu.relaise_5_Reset_only_after_Resetcommand = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(6, bytes_sending_settings(startet + 19))
+        settings_relay_of_the_mcu.relaise_5_Relay_normally_active = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(7, bytes_sending_settings(startet + 19))
 
-        settings_relay_of_the_mcu.relaise_5_event_MCU_devices_lost = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(2, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_5_event_MCU_power_up = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(3, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_5_event_MCU_bus_problem = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(4, bytes_sending_settings(startet + 20))
-        settings_relay_of_the_mcu.relaise_5_event_MCU_battery_overvoltage = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(5, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_5_event_MCU_devices_lost = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_5_event_MCU_power_up = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_5_event_MCU_bus_problem = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(2, bytes_sending_settings(startet + 20))
+        settings_relay_of_the_mcu.relaise_5_event_MCU_battery_overvoltage = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(3, bytes_sending_settings(startet + 20))
 
         settings_relay_of_the_mcu.relaise_5_event_MCU_intern_Temp_lower_Temp_event_value = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(0, bytes_sending_settings(startet + 21))
         settings_relay_of_the_mcu.relaise_5_event_MCU_intern_Temp_higher_Temp_event_value = Umrechnung_bytes_in_struct_status_settings_NEU.return_bit_true_false(1, bytes_sending_settings(startet + 21))

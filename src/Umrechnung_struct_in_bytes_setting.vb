@@ -95,8 +95,8 @@ Module Umrechnung_struct_in_bytes_setting
         bytes_sending_settings(j + 11) = lowbyte_voltage_current_function(settings_of_the_mcu.relaise_2_battery_voltage_off)
         bytes_sending_settings(j + 12) = highbyte1_voltage_current_function(settings_of_the_mcu.relaise_2_battery_voltage_off)
 
-        bytes_sending_settings(j + 13) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_2_battery_SOC_off)
-        bytes_sending_settings(j + 14) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_2_battery_SOC_on)
+        bytes_sending_settings(j + 13) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_2_battery_SOC_on)
+        bytes_sending_settings(j + 14) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_2_battery_SOC_off)
 
         'relaise 3 settings
         j = 38
@@ -117,8 +117,8 @@ Module Umrechnung_struct_in_bytes_setting
         bytes_sending_settings(j + 11) = lowbyte_voltage_current_function(settings_of_the_mcu.relaise_3_battery_voltage_off)
         bytes_sending_settings(j + 12) = highbyte1_voltage_current_function(settings_of_the_mcu.relaise_3_battery_voltage_off)
 
-        bytes_sending_settings(j + 13) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_3_battery_SOC_off)
-        bytes_sending_settings(j + 14) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_3_battery_SOC_on)
+        bytes_sending_settings(j + 13) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_3_battery_SOC_on)
+        bytes_sending_settings(j + 14) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_3_battery_SOC_off)
 
         'relaise 4 settings
         j = 53
@@ -139,8 +139,8 @@ Module Umrechnung_struct_in_bytes_setting
         bytes_sending_settings(j + 11) = lowbyte_voltage_current_function(settings_of_the_mcu.relaise_4_battery_voltage_off)
         bytes_sending_settings(j + 12) = highbyte1_voltage_current_function(settings_of_the_mcu.relaise_4_battery_voltage_off)
 
-        bytes_sending_settings(j + 13) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_4_battery_SOC_off)
-        bytes_sending_settings(j + 14) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_4_battery_SOC_on)
+        bytes_sending_settings(j + 13) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_4_battery_SOC_on)
+        bytes_sending_settings(j + 14) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_4_battery_SOC_off)
 
         'relaise 5 settings
         j = 68
@@ -161,8 +161,8 @@ Module Umrechnung_struct_in_bytes_setting
         bytes_sending_settings(j + 11) = lowbyte_voltage_current_function(settings_of_the_mcu.relaise_5_battery_voltage_off)
         bytes_sending_settings(j + 12) = highbyte1_voltage_current_function(settings_of_the_mcu.relaise_5_battery_voltage_off)
 
-        bytes_sending_settings(j + 13) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_5_battery_SOC_off)
-        bytes_sending_settings(j + 14) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_5_battery_SOC_on)
+        bytes_sending_settings(j + 13) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_5_battery_SOC_on)
+        bytes_sending_settings(j + 14) = integer_in_ein_byte_function(settings_of_the_mcu.relaise_5_battery_SOC_off)
 
         'parallel MPS
         j = 83
@@ -707,8 +707,8 @@ Module Umrechnung_struct_in_bytes_setting
         bytes_sending_relay_settings(j + 11) = lowbyte_voltage_current_function(settings_relay_of_the_mcu.relaise_2_battery_voltage_off)
         bytes_sending_relay_settings(j + 12) = highbyte1_voltage_current_function(settings_relay_of_the_mcu.relaise_2_battery_voltage_off)
 
-        bytes_sending_relay_settings(j + 13) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_2_battery_SOC_off)
-        bytes_sending_relay_settings(j + 14) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_2_battery_SOC_on)
+        bytes_sending_relay_settings(j + 13) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_2_battery_SOC_on)
+        bytes_sending_relay_settings(j + 14) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_2_battery_SOC_off)
 
         ' The event voltage is at 52 and 53, low byte first.
         bytes_sending_relay_settings(j + 15) = lowbyte_voltage_current_function(settings_relay_of_the_mcu.relaise_2_battery_voltage_event_controller)
@@ -811,8 +811,8 @@ Module Umrechnung_struct_in_bytes_setting
         bytes_sending_relay_settings(j + 11) = lowbyte_voltage_current_function(settings_relay_of_the_mcu.relaise_3_battery_voltage_off)
         bytes_sending_relay_settings(j + 12) = highbyte1_voltage_current_function(settings_relay_of_the_mcu.relaise_3_battery_voltage_off)
 
-        bytes_sending_relay_settings(j + 13) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_3_battery_SOC_off)
-        bytes_sending_relay_settings(j + 14) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_3_battery_SOC_on)
+        bytes_sending_relay_settings(j + 13) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_3_battery_SOC_on)
+        bytes_sending_relay_settings(j + 14) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_3_battery_SOC_off)
 
         ' The event voltage is at 89 and 90.
         bytes_sending_relay_settings(j + 15) = lowbyte_voltage_current_function(settings_relay_of_the_mcu.relaise_3_battery_voltage_event_controller)
@@ -915,8 +915,8 @@ Module Umrechnung_struct_in_bytes_setting
         bytes_sending_relay_settings(j + 11) = lowbyte_voltage_current_function(settings_relay_of_the_mcu.relaise_4_battery_voltage_off)
         bytes_sending_relay_settings(j + 12) = highbyte1_voltage_current_function(settings_relay_of_the_mcu.relaise_4_battery_voltage_off)
 
-        bytes_sending_relay_settings(j + 13) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_4_battery_SOC_off)
-        bytes_sending_relay_settings(j + 14) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_4_battery_SOC_on)
+        bytes_sending_relay_settings(j + 13) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_4_battery_SOC_on)
+        bytes_sending_relay_settings(j + 14) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_4_battery_SOC_off)
 
         ' The event voltage is at 126 and 127.
         bytes_sending_relay_settings(j + 15) = lowbyte_voltage_current_function(settings_relay_of_the_mcu.relaise_4_battery_voltage_event_controller)
@@ -1020,8 +1020,8 @@ Module Umrechnung_struct_in_bytes_setting
         bytes_sending_relay_settings(j + 11) = lowbyte_voltage_current_function(settings_relay_of_the_mcu.relaise_5_battery_voltage_off)
         bytes_sending_relay_settings(j + 12) = highbyte1_voltage_current_function(settings_relay_of_the_mcu.relaise_5_battery_voltage_off)
 
-        bytes_sending_relay_settings(j + 13) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_5_battery_SOC_off)
-        bytes_sending_relay_settings(j + 14) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_5_battery_SOC_on)
+        bytes_sending_relay_settings(j + 13) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_5_battery_SOC_on)
+        bytes_sending_relay_settings(j + 14) = integer_in_ein_byte_function(settings_relay_of_the_mcu.relaise_5_battery_SOC_off)
 
         ' The event voltage is at 163 and 164.
         bytes_sending_relay_settings(j + 15) = lowbyte_voltage_current_function(settings_relay_of_the_mcu.relaise_5_battery_voltage_event_controller)

@@ -8,9 +8,9 @@ Partial Module interface_mainexport
     ''' <summary>
     ''' Writes one semicolon-separated line per special-day record to su. Each line holds nine
     ''' system values (time, charge mode, overvoltage, relay 1, external temperature sensor,
-    ''' power-up, temperature, average battery voltage, SOC), then twelve device groups. Each group
+    ''' power-up, temperature, average battery voltage, SOC), then sixteen device groups. Each group
     ''' has voltage, current and eight status values. Every ";;" leaves an empty column between
-    ''' blocks, and the line ends with a trailing ";". That gives 9 + 1 + 12 * 10 + 11 + 1 = 142
+    ''' blocks, and the line ends with a trailing ";". That gives 9 + 1 + 16 * 10 + 15 + 1 = 186
     ''' columns, so any header row must line up with that count. The writer is neither flushed nor
     ''' closed here, so the caller owns su.
     ''' </summary>
@@ -129,7 +129,27 @@ Partial Module interface_mainexport
                          & datalogger_special_day12.devices_status_2 & ";" & datalogger_special_day12.devices_status_3 & ";" _
                          & datalogger_special_day12.devices_status_4 & ";" & datalogger_special_day12.devices_status_5 & ";" _
                          & datalogger_special_day12.devices_status_6 & ";" & datalogger_special_day12.devices_status_7 & ";" _
-                         & datalogger_special_day12.devices_status_8 & ";")
+                         & datalogger_special_day12.devices_status_8 & ";;" & datalogger_special_day13.device13_PV_voltage_discharge_current & ";" _
+                         & datalogger_special_day13.device13_current & ";" & datalogger_special_day13.devices_status_1 & ";" _
+                         & datalogger_special_day13.devices_status_2 & ";" & datalogger_special_day13.devices_status_3 & ";" _
+                         & datalogger_special_day13.devices_status_4 & ";" & datalogger_special_day13.devices_status_5 & ";" _
+                         & datalogger_special_day13.devices_status_6 & ";" & datalogger_special_day13.devices_status_7 & ";" _
+                         & datalogger_special_day13.devices_status_8 & ";;" & datalogger_special_day14.device14_PV_voltage_discharge_current & ";" _
+                         & datalogger_special_day14.device14_current & ";" & datalogger_special_day14.devices_status_1 & ";" _
+                         & datalogger_special_day14.devices_status_2 & ";" & datalogger_special_day14.devices_status_3 & ";" _
+                         & datalogger_special_day14.devices_status_4 & ";" & datalogger_special_day14.devices_status_5 & ";" _
+                         & datalogger_special_day14.devices_status_6 & ";" & datalogger_special_day14.devices_status_7 & ";" _
+                         & datalogger_special_day14.devices_status_8 & ";;" & datalogger_special_day15.device15_PV_voltage_discharge_current & ";" _
+                         & datalogger_special_day15.device15_current & ";" & datalogger_special_day15.devices_status_1 & ";" _
+                         & datalogger_special_day15.devices_status_2 & ";" & datalogger_special_day15.devices_status_3 & ";" _
+                         & datalogger_special_day15.devices_status_4 & ";" & datalogger_special_day15.devices_status_5 & ";" _
+                         & datalogger_special_day15.devices_status_6 & ";" & datalogger_special_day15.devices_status_7 & ";" _
+                         & datalogger_special_day15.devices_status_8 & ";;" & datalogger_special_day16.device16_PV_voltage_discharge_current & ";" _
+                         & datalogger_special_day16.device16_current & ";" & datalogger_special_day16.devices_status_1 & ";" _
+                         & datalogger_special_day16.devices_status_2 & ";" & datalogger_special_day16.devices_status_3 & ";" _
+                         & datalogger_special_day16.devices_status_4 & ";" & datalogger_special_day16.devices_status_5 & ";" _
+                         & datalogger_special_day16.devices_status_6 & ";" & datalogger_special_day16.devices_status_7 & ";" _
+                         & datalogger_special_day16.devices_status_8 & ";")
         Next
 ' Reached after the first unreadable record or after record 99, whichever comes first. Lines
 ' already written stay in su.
