@@ -41,6 +41,13 @@ Public Class StandIn
         Return Window.TextBox_log.Text.Substring(before)
     End Function
 
+    ''' <summary>
+    ''' Stops the controller stand-in, so that nothing answers on the line.
+    ''' </summary>
+    Public Sub Unplug()
+        device.Stop()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Window.Close()
         device.Stop()
