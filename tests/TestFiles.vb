@@ -81,11 +81,4 @@ Friend Module TestFiles
         Next
     End Sub
 
-    ''' <summary>
-    ''' The number of cells of a separated line.
-    ''' </summary>
-    Friend Function cells(ByVal line As String, ByVal separator As Char) As Integer
-        Return line.Split(separator).Length
-    End Function
-
 End Module
