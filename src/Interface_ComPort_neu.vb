@@ -81,7 +81,7 @@ Module Interface_ComPort_neu
 
         If with_echo And n_send > 0 Then
             ' Surplus of an earlier exchange (or a modem's trailing LF) would be taken as echo.
-            Do While comport_read(one_byte, 0, 1, 1, 1) = 1
+            Do While comport_read(one_byte, 1, 1, 1) = 1
             Loop
         End If
 
@@ -93,7 +93,7 @@ Module Interface_ComPort_neu
             If with_echo Then
                 one_byte(0) = write_bytes(i)
                 If Not WriteFile(comport_handle, one_byte, 1, written, IntPtr.Zero) Or written <> 1 Then Return 1
-                If comport_read(one_byte, 0, 1, echozeit, echowartezeit_vorgabe * wiederholungen_warten_auf_echo_vorgabe) <> 1 Then Return 2
+                If comport_read(one_byte, 1, echozeit, echowartezeit_vorgabe * wiederholungen_warten_auf_echo_vorgabe) <> 1 Then Return 2
                 If echo_bytes IsNot Nothing AndAlso i < echo_bytes.Length Then echo_bytes(i) = one_byte(0)
                 If check_echo And one_byte(0) <> write_bytes(i) Then Return 2
             End If
@@ -104,7 +104,7 @@ Module Interface_ComPort_neu
 
         If n_read = 0 Then Return 0
 
-        Dim received As Integer = comport_read(read_bytes, 0, n_read, antwortzeit, antwortwartezeit_vorgabe * wiederholungen_warten_auf_antwort_vorgabe)
+        Dim received As Integer = comport_read(read_bytes, n_read, antwortzeit, antwortwartezeit_vorgabe * wiederholungen_warten_auf_antwort_vorgabe)
         Data_until_transmission_finished = Data_until_transmission_finished - n_read
         If received < n_read Then Return 2
         Return 0
@@ -123,11 +123,11 @@ Module Interface_ComPort_neu
     End Function
 
     ''' <summary>
-    ''' Reads up to count bytes into buffer from offset on. Each ReadFile returns what has come or,
+    ''' Reads up to count bytes into buffer. Each ReadFile returns what has come or,
     ''' when nothing has, after poll_ms; the read ends after idle_polls empty polls in a row, or at
     ''' once when communication_cancel is set. Returns the number of bytes read.
     ''' </summary>
-    Private Function comport_read(ByRef buffer As Byte(), ByVal offset As Integer, ByVal count As Integer, ByVal poll_ms As Integer, ByVal idle_polls As Integer) As Integer
+    Private Function comport_read(ByRef buffer As Byte(), ByVal count As Integer, ByVal poll_ms As Integer, ByVal idle_polls As Integer) As Integer
         Dim received As Integer = 0
         Dim got As Integer
         Dim idle As Integer = 0
@@ -148,7 +148,7 @@ Module Interface_ComPort_neu
             got = 0
             If Not ReadFile(comport_handle, chunk, count - received, got, New OVERLAPPED) Then Exit Do
             If got > 0 Then
-                Array.Copy(chunk, 0, buffer, offset + received, Math.Max(0, Math.Min(got, buffer.Length - offset - received)))
+                Array.Copy(chunk, 0, buffer, received, Math.Max(0, Math.Min(got, buffer.Length - received)))
                 received = received + got
                 idle = 0
                 If count > 1 Then
