@@ -152,9 +152,11 @@ Public Class Hauptfenster
     End Sub
 
     Private Sub Button_date_time_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_date_time.Click
+        Dim firmware As Integer = MCU_Serialnumber
         Dim dialog As New Date_Time_setting()
         dialog.ShowDialog(Me)
         log("Date_Time_setting: message " & number & ", firmware " & MCU_Serialnumber)
+        MCU_Serialnumber = firmware
     End Sub
 
     Private Sub Button_relay_reset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_relay_reset.Click
@@ -482,8 +484,10 @@ Public Class Hauptfenster
 
     Private Sub Button_mcu_info_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_mcu_info.Click
         Dim info(30) As Byte
+        Dim firmware As Integer = MCU_Serialnumber
         Dim result As Integer = maincall_interface_MCU_info(interface_port, info, Port_open_close_communication)
         log("maincall_interface_MCU_info: " & result & ", info " & info(0) & " " & info(1) & ", firmware " & MCU_Serialnumber)
+        MCU_Serialnumber = firmware
     End Sub
 
     Private Sub Button_mcu_baudrate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_mcu_baudrate.Click

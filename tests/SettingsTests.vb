@@ -72,25 +72,41 @@ Public Class SettingsTests
     End Sub
 
     ''' <summary>
-    ''' The date form sends the clock; the controller's day records then start on that day.
+    ''' J9's date form sends the clock and J9 keeps the firmware number that J1 read, so the day
+    ''' export after it decodes records that start on that day.
     ''' </summary>
     <Fact>
     Public Sub J9_sets_the_controller_clock()
         Using s As New StandIn("COM1")
-            Dim dialog As New Date_Time_setting()
-            dialog.Show()
-            dialog.TextBox_send_date_day.Text = "15"
-            dialog.TextBox_send_date_month.Text = "1"
-            dialog.TextBox_send_date_year.Text = "2030"
-            dialog.TextBox_send_time_hours.Text = "10"
-            dialog.TextBox_send_time_minutes.Text = "20"
-            dialog.DomainUpDown_Uhr.Text = "Uhr"
-            dialog.Button_send_date_time_to_mcu.PerformClick()
-
             s.Click(s.Window.Button_read_status)
+            Dim sent As Boolean = False
+            Dim driver As New Windows.Forms.Timer With {.Interval = 200}
+            AddHandler driver.Tick, Sub()
+                                        For Each form As Form In Application.OpenForms.OfType(Of Form)().ToArray()
+                                            Dim dialog As Date_Time_setting = TryCast(form, Date_Time_setting)
+                                            If dialog Is Nothing Then
+                                                If form IsNot s.Window Then form.Close()
+                                            ElseIf Not sent Then
+                                                sent = True
+                                                dialog.TextBox_send_date_day.Text = "15"
+                                                dialog.TextBox_send_date_month.Text = "1"
+                                                dialog.TextBox_send_date_year.Text = "2030"
+                                                dialog.TextBox_send_time_hours.Text = "10"
+                                                dialog.TextBox_send_time_minutes.Text = "20"
+                                                dialog.DomainUpDown_Uhr.Text = "Uhr"
+                                                dialog.BeginInvoke(New Action(AddressOf dialog.Button_send_date_time_to_mcu.PerformClick))
+                                            End If
+                                        Next
+                                    End Sub
+            driver.Start()
+            s.Click(s.Window.Button_date_time)
+            driver.Stop()
+
             s.Window.TextBox_file.Text = Path.Combine(temp_folder(), "days.csv")
             s.Click(s.Window.Button_export_day_average)
-            Assert.Contains(vbLf & "15.1.2030;", IO.File.ReadAllText(s.Window.TextBox_file.Text))
+            Dim rows As String = IO.File.ReadAllText(s.Window.TextBox_file.Text)
+            Assert.Contains(vbLf & "15.1.2030;", rows)
+            Assert.DoesNotContain("0.0.2000;", rows)
         End Using
     End Sub
 
@@ -112,6 +128,7 @@ Public Class SettingsTests
     Public Sub J29_reads_the_controller_info()
         Using s As New StandIn("COM1")
             Assert.Equal("maincall_interface_MCU_info: 0, info 2 9, firmware 109" & vbCrLf, s.Click(s.Window.Button_mcu_info))
+            Assert.Contains("sending_bytes_in_setting_mcu_structure_ab206" & vbCrLf, s.Click(s.Window.Button_read_settings))
         End Using
     End Sub
 
