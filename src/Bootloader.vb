@@ -17,6 +17,7 @@ Module Bootloader
     Public Function MCU_Bootloading_send_correct_enc_file(ByVal Port As String, ByVal enc_filename_MCU24 As String, ByVal enc_filename_MCU48 As String)
         Dim sourcefilenummer As Integer
         Dim returnvalue As Object = 0
+        Dim loader_gestartet As Boolean = False
         ' Neither MCU loader opens the port itself; they use the one opened here and close it at
         ' their end.
         If Port <> "USB" Then
@@ -56,10 +57,12 @@ Module Bootloader
         ' Bytes 0 to 2 must echo the command sent; byte 3 tells which controller variant answered.
         If (ACK_Answer(0) = &H1F And ACK_Answer(1) = &H7A And ACK_Answer(2) = &H9 And ACK_Answer(3) = 1) Then
             bootload_text = "MCU Pic24"
+            loader_gestartet = True
             MCU_Bootloading(Port, enc_filename_MCU24)
         End If
         If (ACK_Answer(0) = &H1F And ACK_Answer(1) = &H7A And ACK_Answer(2) = &H9 And ACK_Answer(3) = 2) Then
             bootload_text = "MCU Pic48"
+            loader_gestartet = True
             MCU_Bootloading_big_microcontroller(Port, enc_filename_MCU48)
         End If
         ' An answer with the right header but byte 3 other than 1 or 2 ends up in the Else branch,
@@ -73,6 +76,7 @@ Module Bootloader
         End If
 ende:
         ' A nonzero Message_function result jumps here with returnvalue still 0.
+        If Port <> "USB" And Not loader_gestartet Then interface_close_comport(handlenumber) 'comport schliessen
         MCU_Bootloading_send_correct_enc_file = returnvalue
     End Function
 
@@ -84,6 +88,7 @@ ende:
     Public Function MCU_Bootloading_send_correct_enc_file_when_MCU_already_in_bootmodus(ByVal Port As String, ByVal enc_filename_MCU24 As String, ByVal enc_filename_MCU48 As String)
         Dim sourcefilenummer As Integer
         Dim returnvalue As Object = 0
+        Dim loader_gestartet As Boolean = False
         If Port <> "USB" Then
             interface_open_comport(Port, handlenumber) 'comport öffnen
         End If
@@ -120,10 +125,12 @@ ende:
 
         If (ACK_Answer(0) = &H1F And ACK_Answer(1) = &H7A And ACK_Answer(2) = &H9 And ACK_Answer(3) = 1) Then
             bootload_text = "MCU Pic24"
+            loader_gestartet = True
             MCU_Bootloading(Port, enc_filename_MCU24)
         End If
         If (ACK_Answer(0) = &H1F And ACK_Answer(1) = &H7A And ACK_Answer(2) = &H9 And ACK_Answer(3) = 2) Then
             bootload_text = "MCU Pic48"
+            loader_gestartet = True
             MCU_Bootloading_big_microcontroller(Port, enc_filename_MCU48)
         End If
         If (ACK_Answer(0) <> &H1F) Or (ACK_Answer(1) <> &H7A) Or (ACK_Answer(2) <> &H9) Then
@@ -133,6 +140,7 @@ ende:
             ACK_Answer(0) = Nothing : ACK_Answer(1) = Nothing : ACK_Answer(2) = Nothing : ACK_Answer(3) = Nothing : ACK_Answer(4) = Nothing : ACK_Answer(5) = Nothing
         End If
 ende:
+        If Port <> "USB" And Not loader_gestartet Then interface_close_comport(handlenumber) 'comport schliessen
         MCU_Bootloading_send_correct_enc_file_when_MCU_already_in_bootmodus = returnvalue
     End Function
 
@@ -1061,11 +1069,13 @@ ende:
             ' The one-byte lead-in goes first. Its answer length is 0, so only the transport
             ' result is checked.
             If Message_function(interface_communication_mcu_comport(cmd_bootload, 1, r1, True, r_string1, 0, False), number) <> 0 Then
+                interface_close_comport(handlenumber) 'comport schliessen
                 GoTo ende
             End If
         End If
         If Port <> "USB" Then
             If Message_function(interface_communication_mcu_comport(cmd_msg1, 7, r1, False, r_string1, 6, False), number) <> 0 Then
+                interface_close_comport(handlenumber) 'comport schliessen
                 GoTo ende
             End If
         End If
@@ -1079,6 +1089,10 @@ ende:
             If Message_function(interface_communication_mcu(cmd_msg1, 7, r1, False, r_string1, 6), number) <> 0 Then
                 GoTo ende
             End If
+        End If
+
+        If Port <> "USB" Then
+            interface_close_comport(handlenumber) 'comport schliessen
         End If
 
         System.Diagnostics.Debug.WriteLine(r_string1(0) & "sollte  " & mppt_adress)
@@ -2072,24 +2086,28 @@ ende:
 
             'Boot Start senden
             If Port <> "USB" Then
-                ' A transport failure during the start jumps to ende with returnvalue still 0.
+                ' A transport failure during the start jumps to ende with returnvalue 3.
                 If Message_function(interface_communication_mcu_comport(cmd_bootload, 1, r1, True, ackmsg, 0, False), number) <> 0 Then
+                    returnvalue = 3
                     GoTo ende
                 End If
             End If
             If Port <> "USB" Then
                 If Message_function(interface_communication_mcu_comport(cmd_msg1, 7, r1, False, ackmsg, 6, False), number) <> 0 Then
+                    returnvalue = 3
                     GoTo ende
                 End If
             End If
 
             If Port = "USB" Then
                 If Message_function(interface_communication_mcu(cmd_bootload, 1, r1, True, ackmsg, 0), number) <> 0 Then
+                    returnvalue = 3
                     GoTo ende
                 End If
             End If
             If Port = "USB" Then
                 If Message_function(interface_communication_mcu(cmd_msg1, 7, r1, False, ackmsg, 6), number) <> 0 Then
+                    returnvalue = 3
                     GoTo ende
                 End If
             End If
@@ -2251,27 +2269,31 @@ ende:
 
                     If Port <> "USB" Then
                         If Message_function(interface_communication_mcu_comport(cmd_bootload, 1, r1, True, ackmsg, 0, False), number) <> 0 Then
-                            ' Unlike MPPT_Bootloading, returnvalue is not set here, so after a
-                            ' transport failure the result depends only on the reset and &HA4
-                            ' replies.
+                            ' As in MPPT_Bootloading, returnvalue is set to 3 here, so after a
+                            ' transport failure the result stays 3 whatever the reset and &HA4
+                            ' replies are.
+                            returnvalue = 3
                             GoTo reset_senden
                         End If
                     End If
 
                     If Port <> "USB" Then
                         If Message_function(interface_communication_mcu_comport(sendebuffer, 106, r1, False, ackmsg, 6, False), number) <> 0 Then
+                            returnvalue = 3
                             GoTo reset_senden
                         End If
                     End If
 
                     If Port = "USB" Then
                         If Message_function(interface_communication_mcu(cmd_bootload, 1, r1, True, ackmsg, 0), number) <> 0 Then
+                            returnvalue = 3
                             GoTo reset_senden
                         End If
                     End If
 
                     If Port = "USB" Then
                         If Message_function(interface_communication_mcu(sendebuffer, 106, r1, False, ackmsg, 6), number) <> 0 Then
+                            returnvalue = 3
                             GoTo reset_senden
                         End If
                     End If
