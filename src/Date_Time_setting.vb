@@ -13,7 +13,12 @@ Public Class Date_Time_setting
             TextBox_send_time_hours.Text = " " Or _
             TextBox_send_time_hours.Text = "  " Or _
             TextBox_send_time_minutes.Text = "" Or _
-            DomainUpDown_Uhr.Text = "" Then
+            DomainUpDown_Uhr.Text = "" Or _
+            Not IsNumeric(TextBox_send_date_day.Text) Or _
+            Not IsNumeric(TextBox_send_date_month.Text) Or _
+            Not IsNumeric(TextBox_send_date_year.Text) Or _
+            Not IsNumeric(TextBox_send_time_minutes.Text) Or _
+            Not Integer.TryParse(TextBox_send_time_hours.Text, help_hours) Then
             Call Message_function(9, number)
         Else
             '1 bis 12 eingeben erlaubt, wenn am, pm angegeben
@@ -43,10 +48,13 @@ Public Class Date_Time_setting
                     If interface_port <> "USB" Then
                         Call interface_open_comport(interface_port, handlenumber)
                     End If
-                    Call mainexport_time_date(interface_port, CInt(TextBox_send_date_year.Text), CInt(TextBox_send_date_month.Text), CInt(TextBox_send_date_day.Text), help_hours, CInt(TextBox_send_time_minutes.Text), Port_open_close_communication)
-                    If (interface_port <> "USB") Then
-                        Call interface_close_comport(handlenumber)
-                    End If
+                    Try
+                        Call mainexport_time_date(interface_port, CInt(TextBox_send_date_year.Text), CInt(TextBox_send_date_month.Text), CInt(TextBox_send_date_day.Text), help_hours, CInt(TextBox_send_time_minutes.Text), Port_open_close_communication)
+                    Finally
+                        If (interface_port <> "USB") Then
+                            Call interface_close_comport(handlenumber)
+                        End If
+                    End Try
                     ' Eleven-byte buffer, indices 0 to 10, for the baud-rate call.
                     ReDim value(10)
 
