@@ -80,11 +80,9 @@ Module Funktionen
         'ohne Seiteneffekt (65 537 hat die gleichen Werte wie 1 in allen bytes, 65 792 hat die gleichen werte
         'wie 256 in allen bytes usw.)
         If dezimalzahl > 65535 Then
-            ' Each step removes 256, which leaves the low byte (bits 0 to 7) as it was. The loop
-            ' stops at 65536 or below, and 65536 itself yields all 16 bits zero.
-            Do While dezimalzahl > 65536
-                dezimalzahl = dezimalzahl - 256
-            Loop
+            ' Keeps the remainder modulo 65536, which leaves bits 0 to 15 as they were. 65536
+            ' itself yields all 16 bits zero.
+            dezimalzahl = dezimalzahl Mod 65536
         End If
 
         stellenzahl = 16 - 1
