@@ -1788,6 +1788,6 @@ Error_code_received:
         ' four run only when show converts to True.
         If show Then label1.Show() : label1.Text = text : label2.Show() : Box.Show()
         ' Converts show a second time, so for a valid value exactly one of the two lines runs.
-        If Not show Then label1.Hide() : label1.Text = text : label2.Hide() : Box.Hide()
+        If Not CBool(show) Then label1.Hide() : label1.Text = text : label2.Hide() : Box.Hide()
     End Function
 End Module
