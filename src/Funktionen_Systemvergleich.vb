@@ -52,6 +52,9 @@ Module Funktionen_Systemvergleich
         If maincall_interface_status(interface_port, adressbus_sourc_target, adressbus_targetc_sourc, adressbus_data, buswerte_software, device_adress_hardware, device_byte_mcu, _
                                      device_byte_device, buffer_in, byte_pointer, Port_open_close_communication) <> linkerror.No_Error Then
             device_status = False
+            If interface_port <> "USB" Then
+                interface_close_comport(handlenumber)
+            End If
             ' Exit Function without an assigned return value returns False, the default for a
             ' Boolean function. resulttext keeps whatever the caller passed in, because it has not
             ' been cleared yet.
