@@ -55,7 +55,7 @@ Module Interface_D2xx
 	Private Declare Function FT_ListDevices Lib "setup_files\FTD2XX.DLL" (ByRef arg1 As Long, ByRef arg2 As Long, ByVal dwFlags As Integer) As Integer
 	Public Const FT_OPEN_BY_SERIAL_NUMBER As Integer = 1
 	Public Const FT_OPEN_BY_DESCRIPTION As Integer = 2
-	Public Declare Function FT_OpenEx Lib "setup_files\FTD2XX.DLL" (ByVal pArg1 As Byte(), ByVal Flags As Integer, ByRef pHandle As IntPtr) As Long
+	Public Declare Function FT_OpenEx Lib "setup_files\FTD2XX.DLL" (ByVal pArg1 As Byte(), ByVal Flags As Integer, ByRef pHandle As IntPtr) As Integer
 	Private Declare Function FT_Open Lib "setup_files\FTD2XX.DLL" (ByVal intDeviceNumber As Short, ByRef i32Handle As IntPtr) As Integer
 	Private Declare Function FT_Close Lib "setup_files\FTD2XX.DLL" (ByVal i32Handle As IntPtr) As Integer
 	Private Declare Function FT_SetBaudRate Lib "setup_files\FTD2XX.DLL" (ByVal i32Handle As IntPtr, ByVal lngBaudRate As Integer) As Integer
@@ -283,8 +283,8 @@ Module Interface_D2xx
 	End Function
 
 	''' <summary>
-	''' Returns 0 on success or when the reply times out, 1 when neither description can be opened,
-	''' and 2 when an echo byte does not arrive.
+	''' Returns 0 on success, 1 when neither description can be opened, and 2 when an echo byte or
+	''' the reply does not arrive.
 	''' </summary>
 	Public Function interface_communication_mcu(ByVal write_byte_all As Byte(), ByVal number_of_sending_bytes As Integer, ByRef echo_byte As Byte(), ByVal with_echo As Boolean, ByRef read_bytes As Byte(), ByVal number_of_receiving_bytes As Integer) As Integer
 
@@ -366,7 +366,7 @@ Module Interface_D2xx
 
 		n_00 = 0
 
-		Dim uartvalues_area_0(16) As Byte
+		Dim uartvalues_area_0(17) As Byte
 		uartvalues_area_0(0) = &H50S
 		uartvalues_area_0(1) = &H68S
 		uartvalues_area_0(2) = &H6FS
@@ -458,10 +458,9 @@ Module Interface_D2xx
 		i_5 = 0
 		n_2 = 0
 
-		' i_5 is overwritten with the queue count on each poll. The loop only ends early when the
-		' queue holds exactly number_of_receiving_bytes, so a count that jumps past it waits until
-		' antwortwartezeit.
-		Do Until i_5 = number_of_receiving_bytes Or n_2 = antwortwartezeit
+		' i_5 is overwritten with the queue count on each poll. The loop ends early once the
+		' queue holds at least number_of_receiving_bytes.
+		Do Until i_5 >= number_of_receiving_bytes Or n_2 = antwortwartezeit
 			error_status_2 = FT_GetQueueStatus(Variablen_Strukturen_sonstige.handlenumber, i_5)
 			n_2 = n_2 + 1
 			' A text snapshot of the wait for display elsewhere, rebuilt on every poll.
@@ -474,8 +473,9 @@ Module Interface_D2xx
 		Variablen_Strukturen_sonstige.Data_until_transmission_finished = Variablen_Strukturen_sonstige.Data_until_transmission_finished - number_of_receiving_bytes
 
 		' On timeout the port is closed without reading. read_bytes keeps its old contents and the
-		' return value stays 0.
-		If n_2 > ((antwortwartezeit) - 1) Then
+		' return value is 2.
+		If i_5 < number_of_receiving_bytes Then
+			interface_communication_mcu = 2 'No incoming characters
 			GoTo schliessen
 		End If
 
@@ -574,6 +574,9 @@ Ausgang_goto_word_modul:
 		Dim Digital_1_2 As Integer
 		Dim Digital As Long
 		FT_HANDLE = FT_Open(0, Variablen_Strukturen_sonstige.handlenumber)
+		If Not (FT_HANDLE = 0) Then
+			Exit Function
+		End If
 		FT_HANDLE_0 = FT_SetBaudRate(Variablen_Strukturen_sonstige.handlenumber, BAUD_19200)
 
 		Counter_writebytes = 0
@@ -588,9 +591,8 @@ Ausgang_goto_word_modul:
 				FT_HANDLE_4 = FT_GetQueueStatus(Variablen_Strukturen_sonstige.handlenumber, lngRXBytes)
 				lngWintries = lngWintries + 1
 			Loop
-			' Waiting more than 900 polls counts as failure, even if the byte arrived before poll
-			' 1000.
-			If lngWintries > 900 Then
+			' Reaching the poll limit with nothing queued counts as failure.
+			If lngRXBytes < 1 Then
 				GoTo schliessen_1
 			End If
 			FT_HANDLE_3 = FT_Read(Variablen_Strukturen_sonstige.handlenumber, ea_read_echo_byte, 1, sendebytes)
@@ -610,7 +612,7 @@ Ausgang_goto_word_modul:
 			n_4 = n_4 + 1
 		Loop
 
-		If n_4 > 900 Then
+		If n_5 < number_of_receiving_bytes Then
 			GoTo schliessen_1
 		End If
 
@@ -646,6 +648,9 @@ schliessen_1:
 		Dim lngRXBytes As Integer
 
 		FT_HANDLE = FT_Open(0, Variablen_Strukturen_sonstige.handlenumber)
+		If Not (FT_HANDLE = 0) Then
+			Exit Function
+		End If
 		FT_HANDLE_0 = FT_SetBaudRate(Variablen_Strukturen_sonstige.handlenumber, BAUD_19200)
 
 		Dim asciiEncoder As New System.Text.ASCIIEncoding()
@@ -668,13 +673,15 @@ schliessen_1:
 		FT_HANDLE_2 = FT_Write(Variablen_Strukturen_sonstige.handlenumber, ea_write_byte, number_of_sending_bytes, gesendete_datenbytes)
 		lngWintries = 0
 		n_2 = 0
-		' The read below runs whether or not the expected count arrived.
+		' The read below runs only when the expected count arrived.
 		Do Until n_2 = number_of_receiving_bytes Or lngWintries = 1000
 			FT_HANDLE_5 = FT_GetQueueStatus(Variablen_Strukturen_sonstige.handlenumber, n_2)
 			lngWintries = lngWintries + 1
 		Loop
 
-		FT_HANDLE_3 = FT_Read(Variablen_Strukturen_sonstige.handlenumber, ea_read_byte, number_of_receiving_bytes, sendebytes)
+		If n_2 >= number_of_receiving_bytes Then
+			FT_HANDLE_3 = FT_Read(Variablen_Strukturen_sonstige.handlenumber, ea_read_byte, number_of_receiving_bytes, sendebytes)
+		End If
 		FT_HANDLE_4 = FT_Close(Variablen_Strukturen_sonstige.handlenumber)
 	End Function
 
@@ -703,6 +710,10 @@ schliessen_1:
 
 		'initialize
 		FT_HANDLE = FT_Open(0, Variablen_Strukturen_sonstige.handlenumber)
+		If Not (FT_HANDLE = 0) Then
+			interface_communication = 1
+			Exit Function
+		End If
 		FT_HANDLE_0 = FT_SetBaudRate(Variablen_Strukturen_sonstige.handlenumber, BAUD_9600)
 
 		Dim asciiEncoder As New System.Text.ASCIIEncoding()
@@ -735,8 +746,10 @@ schliessen_1:
 		Loop
 
 
-		' Reads 24 bytes whether or not the wait succeeded. Bytes 24 to 63 keep the 0x30 filler.
-		error_status_Val_3 = FT_Read(Variablen_Strukturen_sonstige.handlenumber, ea_read_byte, 24, anzahl_datenbytes)
+		' Reads 24 bytes only when at least 24 are queued. Bytes 24 to 63 keep the 0x30 filler.
+		If lngRXBytes >= 24 Then
+			error_status_Val_3 = FT_Read(Variablen_Strukturen_sonstige.handlenumber, ea_read_byte, 24, anzahl_datenbytes)
+		End If
 
 		error_status_Val = FT_Close(Variablen_Strukturen_sonstige.handlenumber)
 

@@ -138,7 +138,7 @@ int FT_ListDevices(int64_t *arg1, int64_t *arg2, int flags)
 	return 0;
 }
 
-int64_t FT_OpenEx(uint8_t *arg, int flags, void **handle)
+int FT_OpenEx(uint8_t *arg, int flags, void **handle)
 {
 	void *h = open_conn();
 	(void)arg; (void)flags;
