@@ -119,6 +119,13 @@ Partial Module Print
         n.DrawString("TIME OFF:", Font_Arial_20_Bold_World, Brushes.Black, Xname, Yname + 120)
         n.DrawString("17:00 Uhr:", Font_Arial_20_Bold_World, Brushes.Black, Xname + XRankValue, Yname + 120)
 
+        Font_Arial_20_Bold_World.Dispose()
+        Font_Arial_50_Bold_World.Dispose()
+        myPen.Dispose()
+        mySolidBrush.Dispose()
+        sf.Dispose()
+        bigPen.Dispose()
+
 
 
     End Function
