@@ -389,7 +389,7 @@ Partial Module Print
         ' pen_grounding draws the bus at x 400 and the wire to the ground symbol, and
         ' pen_groundingb draws the bus at x 450. Red marks positive and blue negative. In both
         ' branches the grounded pole is drawn on the x 400 bus.
-        Dim pen_grounding, pen_groundingb As Pen
+        Dim pen_grounding As Pen = pen_schwarz_3, pen_groundingb As Pen = pen_schwarz_3
 
 
         ' Each charger or load grounded "NEGATIVE" and every MPPT adds 1, and each charger or load
@@ -401,6 +401,7 @@ Partial Module Print
         If grounding_devicepos_greek = (2 * device_count) Then
             pen_grounding = pen_rot_3
             pen_groundingb = pen_blau_3
+            basic_system_data.grounding = "pos"
             ' Battery image at (370, 1065), 115 by 50. The buses stop at y 1070, just inside its
             ' top edge.
             g.DrawImage(picture_battery_pos_print, 370, 1065, 115, 50)
@@ -415,11 +416,11 @@ Partial Module Print
         ' This test runs after the positive one, so when both hold the negative pens are the ones
         ' left for the wiring. Both hold only with device_count 0, where the sum is also 0. A mix
         ' that meets neither test, such as one negative charger (1) and one positive load (2)
-        ' giving 3 against 2, leaves both pens unassigned. Every DrawLine below that uses
-        ' pen_grounding or pen_groundingb needs one of the two branches to have run.
+        ' giving 3 against 2, leaves both pens at their black default, pen_schwarz_3.
         If grounding_devicepos_greek = device_count Then
             pen_grounding = pen_blau_3
             pen_groundingb = pen_rot_3
+            basic_system_data.grounding = "neg"
             g.DrawImage(picture_battery_neg_print, 370, 1065, 115, 50)
             ' Same positions as the positive branch with colours and signs swapped, so the
             ' negative sign sits over the grounded bus at x 400.
@@ -1768,6 +1769,15 @@ Partial Module Print
             g.DrawImage(picture_DIP_mummernblock_big, startx1, startx2 + 15 + k * row_spacing, 80, 10)
             k += 1
         End If
+
+        schriftart_1.Dispose()
+        schriftart_5.Dispose()
+        schriftart_2.Dispose()
+        pen_schwarz_1.Dispose()
+        pen_schwarz_3.Dispose()
+        pen_rot_3.Dispose()
+        pen_blau_3.Dispose()
+        black.Dispose()
 
         ' Always returns Nothing. All output of this function is what it drew on bb.
         Return Nothing
