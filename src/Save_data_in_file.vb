@@ -411,10 +411,9 @@ Module Save_data_in_file
         End If
 
 
-        ' OpenOrCreate without truncation writes from the start of the file. If the file already
-        ' exists and the new dump is shorter than the old one, the old content past the new end
-        ' stays in the file.
-        fs_final = New FileStream(Pfad_Protokoll & "\" & filename & "_final.txt", FileMode.OpenOrCreate, FileAccess.Write)
+        ' Create truncates an existing file before writing. If the new dump is shorter than the
+        ' old one, nothing of the old content past the new end stays in the file.
+        fs_final = New FileStream(Pfad_Protokoll & "\" & filename & "_final.txt", FileMode.Create, FileAccess.Write)
         sw_final = New StreamWriter(fs_final)
 
         ' The loop requires 0 <= number <= bootloader_bytes.Length. A number of 0 writes an empty
