@@ -54,18 +54,6 @@ Partial Module Umrechnung_Dataloggerbytes_in_Structure_NEU
                 ' The 255 test below does not change it.
                 data_available = True
 
-                'ist der Datensatz verfügbar ?
-                If (Not (dayvalues_bytes(0 + number_of_bytes_prior_datasets + Startpoint_first_byte_in_Array) = 255) And Not (dayvalues_bytes(1 + number_of_bytes_prior_datasets + Startpoint_first_byte_in_Array) = 255)) Then
-                    ' The slot is flagged for display and the day counter raised only when neither
-                    ' tested byte is 255. Decoding below runs in both cases, so the struct is
-                    ' filled even for a slot left unflagged. The counter is module state and is
-                    ' not reset in this function, so each call that gets here with non-255 bytes
-                    ' adds one.
-                    Datalogger_datasets_allowed_to_show(datensatznr_mcu) = True
-                    Datenlogger_durchschnittswert_Tage_anzeige = Datenlogger_durchschnittswert_Tage_anzeige + 1
-                End If
-
-
                 If (MCU_Serialnumber < 206) Then
                     ' The three size rules run in ascending order of serial and the last one that
                     ' matches wins. For a serial of 224 or more the 576-byte rule therefore
@@ -81,6 +69,17 @@ Partial Module Umrechnung_Dataloggerbytes_in_Structure_NEU
                     ' byte, so record 0 starts at 1. The largest index admitted here, 90, starts
                     ' at 51841, and its last byte read is 51841 + 573 = 52414.
                     number_of_bytes_prior_datasets = (datensatznr_mcu) * 576 + 1
+                End If
+
+                'ist der Datensatz verfügbar ?
+                If (Not (dayvalues_bytes(0 + number_of_bytes_prior_datasets + Startpoint_first_byte_in_Array) = 255) And Not (dayvalues_bytes(1 + number_of_bytes_prior_datasets + Startpoint_first_byte_in_Array) = 255)) Then
+                    ' The slot is flagged for display and the day counter raised only when neither
+                    ' tested byte is 255. Decoding below runs in both cases, so the struct is
+                    ' filled even for a slot left unflagged. The counter is module state and is
+                    ' not reset in this function, so each call that gets here with non-255 bytes
+                    ' adds one.
+                    Datalogger_datasets_allowed_to_show(datensatznr_mcu) = True
+                    Datenlogger_durchschnittswert_Tage_anzeige = Datenlogger_durchschnittswert_Tage_anzeige + 1
                 End If
 
                 ' Cleared before the header: while the header is read, its offsets count from the
@@ -629,16 +628,6 @@ Partial Module Umrechnung_Dataloggerbytes_in_Structure_NEU
                 ' As in the newest layout, True only records that the index passed the range test.
                 data_available = True
 
-                'ist der datensatz verfügbar ?
-                If (Not (dayvalues_bytes(0 + number_of_bytes_prior_datasets + Startpoint_first_byte_in_Array) = 255) And Not (dayvalues_bytes(1 + number_of_bytes_prior_datasets + Startpoint_first_byte_in_Array) = 255)) Then
-                    ' The slot is flagged and counted only when neither tested byte is 255. The
-                    ' decoding below runs in both cases, and a repeated call for the same index
-                    ' counts again.
-                    Datalogger_datasets_allowed_to_show(datensatznr_mcu) = True
-                    Datenlogger_durchschnittswert_Tage_anzeige = Datenlogger_durchschnittswert_Tage_anzeige + 1
-                End If
-
-
                 If (MCU_Serialnumber < 206) Then
                     ' Example below 206: record 2 starts at 2 * 176 + 1 = 353. The + 1 skips the
                     ' count byte.
@@ -648,6 +637,15 @@ Partial Module Umrechnung_Dataloggerbytes_in_Structure_NEU
                     ' Example from 206: record 2 starts at 2 * 448 + 1 = 897. The two serial
                     ' ranges do not overlap, so only one of these assignments applies.
                     number_of_bytes_prior_datasets = (datensatznr_mcu) * 448 + 1
+                End If
+
+                'ist der datensatz verfügbar ?
+                If (Not (dayvalues_bytes(0 + number_of_bytes_prior_datasets + Startpoint_first_byte_in_Array) = 255) And Not (dayvalues_bytes(1 + number_of_bytes_prior_datasets + Startpoint_first_byte_in_Array) = 255)) Then
+                    ' The slot is flagged and counted only when neither tested byte is 255. The
+                    ' decoding below runs in both cases, and a repeated call for the same index
+                    ' counts again.
+                    Datalogger_datasets_allowed_to_show(datensatznr_mcu) = True
+                    Datenlogger_durchschnittswert_Tage_anzeige = Datenlogger_durchschnittswert_Tage_anzeige + 1
                 End If
 
                 ' Stays 0 for serials below 206. Those records have no header, so the date sits at
