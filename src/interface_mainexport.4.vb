@@ -35,6 +35,7 @@ Partial Module interface_mainexport
         ' No encoding is given, so text is written as UTF-8 without a byte order mark. Closing sw2
         ' also closes FS.
         Dim sw2 As New System.IO.StreamWriter(FS)
+        Try
 
         '**************************************************************************
         'Spalten Adressen der Datalogger Ah ausgeben  
@@ -387,6 +388,9 @@ Partial Module interface_mainexport
             sw2.Close()
         End If
 
+        Finally
+            sw2.Close()
+        End Try
         ' test is only ever set to Nothing, so callers always get Nothing back.
         Return test
     End Function
