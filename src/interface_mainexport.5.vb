@@ -171,6 +171,10 @@ Partial Module interface_mainexport
                 MCU_Seriennummer = Device1(0) * 100 + Device1(1)
             End If
 
+            'Voreinstellungen wieder auf den Anfangswert.
+            echowartezeit_vorgabe_USB = Echartewzeit
+            antwortwartezeit_vorgabe_USB = Antwortwartezeit
+
             ' Below 108 this jumps to X1, which closes the comport when Comport_open_close is set.
             ' A value of exactly 108 jumps to X2 and skips closing. Both cases show message 103.
             If MCU_Seriennummer < 108 Then
@@ -182,9 +186,6 @@ Partial Module interface_mainexport
                 Message_function(103, answer)
                 GoTo X2
             End If
-            'Voreinstellungen wieder auf den Anfangswert.
-            echowartezeit_vorgabe_USB = Echartewzeit
-            antwortwartezeit_vorgabe_USB = Antwortwartezeit
             '-------------------------------------------------------------------------------------------------------------------
             Device2(0) = 10
             ' Command 10 is sent before the relay reset bytes. A nonzero result from
@@ -250,6 +251,12 @@ Partial Module interface_mainexport
             MCU_Seriennummer = Device1(0) * 100 + Device1(1)
         End If
 
+        'Voreinstellungen wieder auf den Anfangswert.
+        echowartezeit_vorgabe = echowartezeit_vorgabe_holding_variable
+        antwortwartezeit_vorgabe = antwortwartezeit_vorgabe_holding_variable
+        wiederholungen_warten_auf_echo_vorgabe = echowartezeit_vorgabe_holding_variable_wiederholungen
+        wiederholungen_warten_auf_antwort_vorgabe = antwortwartezeit_vorgabe_holding_variable_wiederholungen
+
         'Reset gibt es erst ab MCU Seriennummer 200
         If MCU_Seriennummer < 109 Then
             Message_function(103, answer)
@@ -259,11 +266,6 @@ Partial Module interface_mainexport
         If MCU_Seriennummer < 200 Then
             GoTo X1
         End If
-        'Voreinstellungen wieder auf den Anfangswert.
-        echowartezeit_vorgabe = echowartezeit_vorgabe_holding_variable
-        antwortwartezeit_vorgabe = antwortwartezeit_vorgabe_holding_variable
-        wiederholungen_warten_auf_echo_vorgabe = echowartezeit_vorgabe_holding_variable_wiederholungen
-        wiederholungen_warten_auf_antwort_vorgabe = antwortwartezeit_vorgabe_holding_variable_wiederholungen
         '-------------------------------------------------------------------------------------------------------------------
 
         '-------------------------------------------------------------------------------------------------------------------
