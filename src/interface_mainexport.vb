@@ -184,7 +184,7 @@ Partial Module interface_mainexport
             test_antwortwartezeit_vorgabe_USB = antwortwartezeit_vorgabe_USB
 
             ' Larger echo and answer timeouts apply while the firmware is probed. The saved values
-            ' are put back only once the check passes.
+            ' are put back after it, whatever it finds.
             echowartezeit_vorgabe_USB = 1000000
             antwortwartezeit_vorgabe_USB = 200000
 
@@ -206,6 +206,10 @@ Partial Module interface_mainexport
                 MCU_Seriennummer = MCU_USB_Bits_Available(0) * 100 + MCU_USB_Bits_Available(1)
             End If
 
+            echowartezeit_vorgabe_USB = test_echowartezeit_vorgabe_USB
+
+            antwortwartezeit_vorgabe_USB = test_antwortwartezeit_vorgabe_USB
+
             If MCU_Seriennummer < 108 Then
 
                 Message_function(103, Meldung_1)
@@ -221,10 +225,6 @@ Partial Module interface_mainexport
                 Return Return_wert
 
             Else
-
-                echowartezeit_vorgabe_USB = test_echowartezeit_vorgabe_USB
-
-                antwortwartezeit_vorgabe_USB = test_antwortwartezeit_vorgabe_USB
 
                 MCU_USB_datenpacket_Available(0) = 10
 
@@ -284,18 +284,17 @@ Partial Module interface_mainexport
                 MCU_Seriennummer = MCU_USB_Bits_Available(0) * 100 + MCU_USB_Bits_Available(1)
             End If
 
+            echowartezeit_vorgabe = test_echowartezeit_vorgabe
+            antwortwartezeit_vorgabe = test_antwortwartezeit_vorgabe
+            wiederholungen_warten_auf_echo_vorgabe = test_wiederholungen_warten_auf_echo_vorgabe
+            wiederholungen_warten_auf_antwort_vorgabe = test_wiederholungen_warten_auf_antwort_vorgabe
+
             If MCU_Seriennummer < 109 Then
 
                 Message_function(103, Meldung_3)
                 Return_wert = 1
 
             ElseIf MCU_Seriennummer >= 200 Then
-
-                echowartezeit_vorgabe = test_echowartezeit_vorgabe
-                antwortwartezeit_vorgabe = test_antwortwartezeit_vorgabe
-                wiederholungen_warten_auf_echo_vorgabe = test_wiederholungen_warten_auf_echo_vorgabe
-                wiederholungen_warten_auf_antwort_vorgabe = test_wiederholungen_warten_auf_antwort_vorgabe
-
 
                 MCU_USB_datenpacket_Available(0) = 10
 
@@ -366,6 +365,10 @@ Partial Module interface_mainexport
                 MCU_Serialnumber = MCU_USB_Bits_Available(0) * 100 + MCU_USB_Bits_Available(1)
             End If
 
+            echowartezeit_vorgabe_USB = test_echowartezeit_vorgabe_USB
+
+            antwortwartezeit_vorgabe_USB = test_antwortwartezeit_vorgabe_USB
+
             If MCU_Serialnumber < 108 Then
 
                 Message_function(103, Meldung_1)
@@ -382,10 +385,6 @@ Partial Module interface_mainexport
                 Exit Function
 
             Else
-
-                echowartezeit_vorgabe_USB = test_echowartezeit_vorgabe_USB
-
-                antwortwartezeit_vorgabe_USB = test_antwortwartezeit_vorgabe_USB
 
                 ' Command byte 16 announces a block of exactly 185 relay setting bytes.
                 MCU_USB_datenpacket_Available(0) = 16
@@ -431,17 +430,16 @@ Partial Module interface_mainexport
                 MCU_Serialnumber = MCU_USB_Bits_Available(0) * 100 + MCU_USB_Bits_Available(1)
             End If
 
+            echowartezeit_vorgabe = test_echowartezeit_vorgabe
+            antwortwartezeit_vorgabe = test_antwortwartezeit_vorgabe
+            wiederholungen_warten_auf_echo_vorgabe = test_wiederholungen_warten_auf_echo_vorgabe
+            wiederholungen_warten_auf_antwort_vorgabe = test_wiederholungen_warten_auf_antwort_vorgabe
+
             If MCU_Serialnumber < 109 Then
 
                 Message_function(103, Meldung_3)
 
             Else
-
-                echowartezeit_vorgabe = test_echowartezeit_vorgabe
-                antwortwartezeit_vorgabe = test_antwortwartezeit_vorgabe
-                wiederholungen_warten_auf_echo_vorgabe = test_wiederholungen_warten_auf_echo_vorgabe
-                wiederholungen_warten_auf_antwort_vorgabe = test_wiederholungen_warten_auf_antwort_vorgabe
-
 
                 MCU_USB_datenpacket_Available(0) = 16
                 Message_function(interface_communication_mcu_comport(MCU_USB_datenpacket_Available, 1, puffer, True, relay_buffer_ausgabe, 0, True), number)
@@ -513,16 +511,15 @@ Partial Module interface_mainexport
                 MCU_Serialnumber = 105
             End If
 
+            echowartezeit_vorgabe_USB = test_echowartezeit_vorgabe_USB
+
+            antwortwartezeit_vorgabe_USB = test_antwortwartezeit_vorgabe_USB
 
             If MCU_Serialnumber < 109 Then
 
                 Message_function(103, Meldung_1)
 
             Else
-
-                echowartezeit_vorgabe_USB = test_echowartezeit_vorgabe_USB
-
-                antwortwartezeit_vorgabe_USB = test_antwortwartezeit_vorgabe_USB
 
                 ausgabe_array(0) = 2
 
