@@ -104,13 +104,16 @@ Public Class DataloggerTests
             s.Click(s.Window.Button_default_settings)
             Assert.Contains("System_installation_print: printed on ", s.Click(s.Window.Button_print_system))
             Assert.Contains("MPS_installation_print: printed on ", s.Click(s.Window.Button_print_mps))
+            ' A positively grounded charger beside a negatively grounded load still prints.
+            status_mps_charger_00.grounding = "POSITIVE"
+            Assert.Contains("System_installation_print: printed on ", s.Click(s.Window.Button_print_system))
         End Using
         Dim waited As Integer = 0
-        Do Until (Directory.Exists(folder) AndAlso Directory.GetFiles(folder, "*.pdf").Length >= before + 2) Or waited > 60
+        Do Until (Directory.Exists(folder) AndAlso Directory.GetFiles(folder, "*.pdf").Length >= before + 3) Or waited > 60
             Threading.Thread.Sleep(500)
             waited += 1
         Loop
-        Assert.Equal(before + 2, Directory.GetFiles(folder, "*.pdf").Length)
+        Assert.Equal(before + 3, Directory.GetFiles(folder, "*.pdf").Length)
     End Sub
 
 End Class

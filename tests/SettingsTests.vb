@@ -107,6 +107,15 @@ Public Class SettingsTests
             Dim rows As String = IO.File.ReadAllText(s.Window.TextBox_file.Text)
             Assert.Contains(vbLf & "15.1.2030;", rows)
             Assert.DoesNotContain("0.0.2000;", rows)
+
+            ' Letters in the hours field get message 9 and send nothing.
+            Using dialog As New Date_Time_setting()
+                dialog.Show()
+                dialog.TextBox_send_time_hours.Text = "ab"
+                number = 0
+                dialog.Button_send_date_time_to_mcu.PerformClick()
+                Assert.Equal(9, number)
+            End Using
         End Using
     End Sub
 
@@ -151,7 +160,7 @@ Public Class SettingsTests
 
     ''' <summary>
     ''' Over USB the E9 wait reads the whole day-data length; a device that sends it must fit the
-    ''' reply buffer.
+    ''' reply buffer, and one that sends less fails the check.
     ''' </summary>
     <Fact>
     Public Sub J31_over_USB_takes_a_full_length_reply()
@@ -159,16 +168,20 @@ Public Class SettingsTests
             Dim device As New TcpListener(IPAddress.Loopback, 0)
             device.Start()
             Environment.SetEnvironmentVariable("DEVICE_STANDIN_ADDRESS", "127.0.0.1:" & CType(device.LocalEndpoint, IPEndPoint).Port)
+            ' The echo, then a reply one byte short, then a full one.
             Dim answer As New Thread(Sub()
-                                         Using line As TcpClient = device.AcceptTcpClient()
-                                             Dim command As Integer = line.GetStream().ReadByte()
-                                             Dim reply(41665) As Byte
-                                             reply(0) = CByte(command)
-                                             line.GetStream().Write(reply, 0, reply.Length)
-                                             line.GetStream().ReadByte()
-                                         End Using
+                                         For Each length As Integer In {41665, 41666}
+                                             Using line As TcpClient = device.AcceptTcpClient()
+                                                 Dim command As Integer = line.GetStream().ReadByte()
+                                                 Dim reply(length - 1) As Byte
+                                                 reply(0) = CByte(command)
+                                                 line.GetStream().Write(reply, 0, reply.Length)
+                                                 line.Client.Poll(-1, SelectMode.SelectRead)
+                                             End Using
+                                         Next
                                      End Sub)
             answer.Start()
+            Assert.Equal(1, maincall_interface_send_byte_until_answer("USB", True))
             Assert.Equal(0, maincall_interface_send_byte_until_answer("USB", True))
             GC.Collect()
             answer.Join()
