@@ -201,7 +201,7 @@ Ende:
             Dim wdh_antwort_vorgabe_bk As Integer
 
             ' The four serial wait settings are swapped for the baud-rate dependent values during
-            ' the probe and info read, and restored at 211.
+            ' the probe and info read, and restored after them and at Comport_schliessen.
             echowartezeit_vorgabe_bk = echowartezeit_vorgabe
             antwortwartezeit_vorgabe_bk = antwortwartezeit_vorgabe
             wdh_echo_vorgabe_bk = wiederholungen_warten_auf_echo_vorgabe
@@ -304,8 +304,12 @@ Ende:
             End If
 
 ' Every serial exit, success or failure, passes here, so the port is closed if this call opened
-' it.
+' it, and a failed probe or info read leaves no baud-rate waits behind.
 Comport_schliessen:
+            echowartezeit_vorgabe = echowartezeit_vorgabe_bk
+            antwortwartezeit_vorgabe = antwortwartezeit_vorgabe_bk
+            wiederholungen_warten_auf_echo_vorgabe = wdh_echo_vorgabe_bk
+            wiederholungen_warten_auf_antwort_vorgabe = wdh_antwort_vorgabe_bk
             If Comport_open_close = True Then interface_close_comport(handlenumber)
 
         End If 'USB / Comport

@@ -22,10 +22,13 @@ Public Class StatusTests
     Public Sub J1_stops_before_decoding_when_nothing_answers()
         Using s As New StandIn("COM1")
             s.Unplug()
+            Dim waits As Integer = echowartezeit_vorgabe
             Dim started As DateTime = DateTime.Now
             Dim log As String = s.Click(s.Window.Button_read_status)
             Assert.Equal("maincall_interface_status: 1" & vbCrLf, log)
             Assert.True((DateTime.Now - started).TotalSeconds < 5)
+            ' The short probe waits do not outlast the failed probe.
+            Assert.Equal(waits, echowartezeit_vorgabe)
         End Using
     End Sub
 
