@@ -333,6 +333,8 @@ Partial Module Print
         If ADRESSES.adress_mps_load_15 <> 999 And status_mps_load_15.grounding = "NEGATIVE" Then grounding_devicepos_greek += 1
 
         ' MPPT units add 1 with no grounding test, the same weight as a negative charger or load.
+        ' Their share is kept in grounding_mppt, as they take the grounding of the system.
+        Dim grounding_mppt As Integer = grounding_devicepos_greek
         If ADRESSES.adress_mppt_00 <> 999 Then grounding_devicepos_greek += 1
         If ADRESSES.adress_mppt_01 <> 999 Then grounding_devicepos_greek += 1
         If ADRESSES.adress_mppt_02 <> 999 Then grounding_devicepos_greek += 1
@@ -349,10 +351,11 @@ Partial Module Print
         If ADRESSES.adress_mppt_13 <> 999 Then grounding_devicepos_greek += 1
         If ADRESSES.adress_mppt_14 <> 999 Then grounding_devicepos_greek += 1
         If ADRESSES.adress_mppt_15 <> 999 Then grounding_devicepos_greek += 1
+        grounding_mppt = grounding_devicepos_greek - grounding_mppt
 
         basic_system_data.grounding = "pos"
         ' Positive units weigh 2, so any mix of negative and positive lands between device_count
-        ' and 2 * device_count and matches neither test below.
+        ' and 2 * device_count less the MPPTs and matches neither test below.
         If ADRESSES.adress_mps_charger_00 <> 999 And status_mps_charger_00.grounding = "POSITIVE" Then grounding_devicepos_greek += 2
         If ADRESSES.adress_mps_charger_01 <> 999 And status_mps_charger_01.grounding = "POSITIVE" Then grounding_devicepos_greek += 2
         If ADRESSES.adress_mps_charger_02 <> 999 And status_mps_charger_02.grounding = "POSITIVE" Then grounding_devicepos_greek += 2
@@ -393,12 +396,12 @@ Partial Module Print
 
 
         ' Each charger or load grounded "NEGATIVE" and every MPPT adds 1, and each charger or load
-        ' grounded "POSITIVE" adds 2. So the sum equals 2 * device_count only when there are no
-        ' MPPTs and every charger and load reports "POSITIVE". It equals device_count whenever the
+        ' grounded "POSITIVE" adds 2. So the sum equals 2 * device_count less the MPPTs only when
+        ' every charger and load reports "POSITIVE". It equals device_count whenever the
         ' positive units are as many as the units reporting neither string, which includes every
-        ' charger and load reporting "NEGATIVE". Example: three positive chargers and no MPPT give
-        ' 6 against a device_count of 3, so this branch runs.
-        If grounding_devicepos_greek = (2 * device_count) Then
+        ' charger and load reporting "NEGATIVE". Example: three positive chargers and one MPPT give
+        ' 7 against a device_count of 4, 2 * 4 - 1 = 7, so this branch runs.
+        If grounding_devicepos_greek = (2 * device_count) - grounding_mppt Then
             pen_grounding = pen_rot_3
             pen_groundingb = pen_blau_3
             basic_system_data.grounding = "pos"
@@ -414,9 +417,9 @@ Partial Module Print
         End If
 
         ' This test runs after the positive one, so when both hold the negative pens are the ones
-        ' left for the wiring. Both hold only with device_count 0, where the sum is also 0. A mix
-        ' that meets neither test, such as one negative charger (1) and one positive load (2)
-        ' giving 3 against 2, leaves both pens at their black default, pen_schwarz_3.
+        ' left for the wiring. Both hold only with no charger or load, where the sum is the
+        ' MPPTs. A mix that meets neither test, such as one negative charger (1) and one positive
+        ' load (2) giving 3 against 2, leaves both pens at their black default, pen_schwarz_3.
         If grounding_devicepos_greek = device_count Then
             pen_grounding = pen_blau_3
             pen_groundingb = pen_rot_3

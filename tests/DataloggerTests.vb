@@ -107,6 +107,17 @@ Public Class DataloggerTests
             ' A positively grounded charger beside a negatively grounded load still prints.
             status_mps_charger_00.grounding = "POSITIVE"
             Assert.Contains("System_installation_print: printed on ", s.Click(s.Window.Button_print_system))
+            ' A positive charger and load beside the MPPT: the plan is drawn as positively grounded
+            ' (red plus pole), not in the black of an unknown grounding.
+            status_mps_load_00.grounding = "POSITIVE"
+            Dim red As Boolean = False
+            Using page As New Drawing.Bitmap(850, 1150), g As Drawing.Graphics = Drawing.Graphics.FromImage(page)
+                System_installation_print(g, New Drawing.Rectangle(0, 0, 850, 1150), ALL_ACTUAL_SYSTEM_ADRESSES)
+                For y As Integer = 0 To page.Height - 1
+                    If page.GetPixel(400, y).ToArgb() = rot.ToArgb() Then red = True
+                Next
+            End Using
+            Assert.True(red)
         End Using
         Dim waited As Integer = 0
         Do Until (Directory.Exists(folder) AndAlso Directory.GetFiles(folder, "*.pdf").Length >= before + 3) Or waited > 60
