@@ -60,18 +60,6 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
 
             Datensatznummer = True
 
-            ' Both offsets are still zero at this point. The test therefore reads bytes 0 and 1 of
-            ' the whole buffer rather than of the selected record, and it gives the same answer
-            ' for every record number. Moving it below the offset calculation would change which
-            ' bytes decide it. A position gets its flag in Datalogger_datasets_allowed_to_show
-            ' only when neither byte is &HFF, and only then does the shown-day counter rise.
-            If dayvalues_bytes(0 + Adresszahler + Adresszahler2) <> &HFF And dayvalues_bytes(1 + Adresszahler + Adresszahler2) <> &HFF Then
-                Variablen_Strukturen.Datalogger_datasets_allowed_to_show(datensatznr_MCU) = True
-                ' The counter rises on every call that passes the test, so calling this function
-                ' twice for the same record counts it twice. Nothing in this function resets it.
-                Datenlogger_durchschnittswert_Tage_anzeige += 1
-            End If
-
             ' The record stride depends on MCU_Serialnumber: 176 bytes below 206, 448 from 206,
             ' and 576 from 224. The +1 skips the count byte at index 0, so records start at byte
             ' 1. Example: position 2 on a controller with serial 230 starts at 2 * 576 + 1 = 1153.
@@ -343,6 +331,16 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
 
             End If
 
+            ' Both offsets now point at the record's date bytes, behind the header. A position
+            ' gets its flag in Datalogger_datasets_allowed_to_show only when neither byte is &HFF,
+            ' and only then does the shown-day counter rise.
+            If dayvalues_bytes(0 + Adresszahler + Adresszahler2) <> &HFF And dayvalues_bytes(1 + Adresszahler + Adresszahler2) <> &HFF Then
+                Variablen_Strukturen.Datalogger_datasets_allowed_to_show(datensatznr_MCU) = True
+                ' The counter rises on every call that passes the test, so calling this function
+                ' twice for the same record counts it twice. Nothing in this function resets it.
+                Datenlogger_durchschnittswert_Tage_anzeige += 1
+            End If
+
             ' The arrays are sized 21, but only indices 0 to 7 are read. They are declared inside
             ' the If, so each call gets new arrays.
             Dim binary_aray3(20) As Integer
@@ -399,7 +397,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             md = 0
             ' Device blocks start at offset 32, after the day fields end at offset 27, and repeat
             ' every 17 bytes: 32, 49, 66, up to 287 for devices 1 to 16. Each block is read at its
-            ' offsets 0 to 13: three two-byte values, then two four-byte energy counters.
+            ' offsets 0 to 14: three two-byte values, two four-byte energy counters, the status.
             md = 32
 
             average_dayvalues_struct.device1_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -409,7 +407,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             ' Both are passed to Number_calculation_4_digits in ascending address order.
             average_dayvalues_struct.device1_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device1_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device1_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device1_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 49
             average_dayvalues_struct.device2_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -417,7 +415,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device2_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device2_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device2_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device2_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device2_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 66
             average_dayvalues_struct.device3_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -425,7 +423,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device3_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device3_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device3_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device3_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device3_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 83
             average_dayvalues_struct.device4_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -433,7 +431,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device4_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device4_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device4_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device4_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device4_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 100
             average_dayvalues_struct.device5_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -441,7 +439,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device5_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device5_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device5_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device5_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device5_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 117
             average_dayvalues_struct.device6_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -449,7 +447,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device6_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device6_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device6_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device6_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device6_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 134
             average_dayvalues_struct.device7_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -457,7 +455,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device7_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device7_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device7_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device7_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device7_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 151
             average_dayvalues_struct.device8_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -465,7 +463,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device8_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device8_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device8_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device8_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device8_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 168
             average_dayvalues_struct.device9_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -473,7 +471,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device9_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device9_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device9_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device9_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device9_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 185
             average_dayvalues_struct.device10_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -481,7 +479,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device10_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device10_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device10_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device10_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device10_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 202
             average_dayvalues_struct.device11_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -489,7 +487,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device11_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device11_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device11_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device11_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device11_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 219
             average_dayvalues_struct.device12_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -497,7 +495,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device12_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device12_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device12_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device12_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device12_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 236
             average_dayvalues_struct.device13_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -505,7 +503,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device13_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device13_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device13_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device13_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device13_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 253
             average_dayvalues_struct.device14_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -513,7 +511,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device14_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device14_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device14_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device14_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device14_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 270
             average_dayvalues_struct.device15_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -521,11 +519,11 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device15_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device15_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device15_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device15_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device15_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
             md = 287
             ' This is the last device block and the highest offset read in a record: Adresszahler2
-            ' + 287 + 13, which is 572 past Adresszahler when the header is present.
+            ' + 287 + 14, which is 573 past Adresszahler when the header is present.
             ' dayvalues_bytes must reach at least that far, or the indexing throws
             ' IndexOutOfRangeException.
             average_dayvalues_struct.device16_PV_voltage__Ahout = Number_calculation_2_digits(dayvalues_bytes(0 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(1 + Adresszahler + Adresszahler2 + md))
@@ -533,7 +531,7 @@ Module Umrechnung_Dataloggerbytes_in_Structure_NEU_2
             average_dayvalues_struct.device16_day_max_current = Number_calculation_2_digits(dayvalues_bytes(4 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(5 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device16_Wh_Whout = Number_calculation_4_digits(dayvalues_bytes(6 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(7 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(8 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(9 + Adresszahler + Adresszahler2 + md))
             average_dayvalues_struct.device16_Whin = Number_calculation_4_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(11 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(12 + Adresszahler + Adresszahler2 + md), dayvalues_bytes(13 + Adresszahler + Adresszahler2 + md))
-            average_dayvalues_struct.device16_status = Number_calculation_1_digits(dayvalues_bytes(10 + Adresszahler + Adresszahler2 + md))
+            average_dayvalues_struct.device16_status = Number_calculation_1_digits(dayvalues_bytes(14 + Adresszahler + Adresszahler2 + md))
 
         Else
             Datensatznummer = False
